@@ -1,0 +1,79 @@
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Starts frmMain as the program does, each time in a data folder of its own, reaches its private
+''' parts, and answers the modal dialogs that it opens.
+''' </summary>
+Module Harness
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    ''' <summary>
+    ''' A new data folder (XDG_DATA_HOME), the command line given, then frmMain shown as the start shows it.
+    ''' </summary>
+    Public Function StartMain(ParamArray Args() As String) As frmMain
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", NewFolder())
+        Dim app As Object = GetType(frmMain).Assembly.GetType("yEdit2.My.MyProject").GetProperty("Application", Flags).GetValue(Nothing)
+        app.GetType().GetProperty("InternalCommandLine", Flags).SetValue(app, New ObjectModel.ReadOnlyCollection(Of String)(Args))
+        Run(app, "OnCreateMainForm")
+        Dim f As frmMain = CType(app.GetType().GetProperty("MainForm", Flags).GetValue(app), frmMain)
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Public Function NewFolder() As String
+        Dim strFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "yEdit2Tests", Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(strFolder)
+        Return strFolder
+    End Function
+
+    Public Function Run(ByVal obj As Object, ByVal Name As String, ParamArray Args() As Object) As Object
+        Return obj.GetType().GetMethod(Name, Flags).Invoke(obj, Args)
+    End Function
+
+    Public Function Field(ByVal obj As Object, ByVal Name As String) As Object
+        Return obj.GetType().GetField(Name, Flags).GetValue(obj)
+    End Function
+
+    Public Sub SetField(ByVal obj As Object, ByVal Name As String, ByVal Value As Object)
+        obj.GetType().GetField(Name, Flags).SetValue(obj, Value)
+    End Sub
+
+    ''' <summary>
+    ''' Runs Action while every modal dialog that opens is handed to Answer.
+    ''' </summary>
+    Public Sub WithDialogs(ByVal Answer As Action(Of Form), ByVal Action As Action)
+        Using tmr As New Timer With {.Interval = 50}
+            AddHandler tmr.Tick, Sub()
+                                     For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
+                                         If frm.Modal AndAlso frm.Visible Then
+                                             Answer(frm)
+                                         End If
+                                     Next
+                                 End Sub
+            tmr.Start()
+            Action()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The text of a message box; "" for other forms.
+    ''' </summary>
+    Public Function MessageOf(ByVal frm As Form) As String
+        Dim fld As FieldInfo = frm.GetType().GetField("msgbox_text", Flags)
+        Return If(fld Is Nothing, "", CStr(fld.GetValue(frm)))
+    End Function
+
+    ''' <summary>
+    ''' Clicks the dialog's button with this caption.
+    ''' </summary>
+    Public Sub Click(ByVal frm As Form, ByVal Caption As String)
+        AllControls(frm).OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = Caption).PerformClick()
+    End Sub
+
+    Public Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
+    End Function
+End Module

@@ -1,0 +1,9 @@
+Public Class StartTests
+    <Fact>
+    Public Sub MainWindowOpensWithItsMenus()
+        Dim f As frmMain = StartMain()
+        Assert.Equal({"File", "Edit", "Words", "Tools", "Help"}, f.MenuStrip1.Items.Cast(Of ToolStripItem).Select(Function(i) i.Text).ToArray)
+        Assert.True(f.StatusStrip1.Visible)
+        f.Dispose()
+    End Sub
+End Class
