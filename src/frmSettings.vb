@@ -12,6 +12,7 @@ Public Class frmSettings
         cSettings.sSet("Seconds", Val(txtSeconds.Text))
         cSettings.sSet("Words", Val(txtWords.Text))
 
+        DialogResult = System.Windows.Forms.DialogResult.OK
         Me.Hide()
         cDelay.DoEvents()
     End Sub

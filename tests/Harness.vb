@@ -10,10 +10,17 @@ Module Harness
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
 
     ''' <summary>
-    ''' A new data folder (XDG_DATA_HOME), the command line given, then frmMain shown as the start shows it.
+    ''' A new data folder (under XDG_DATA_HOME), the command line given, then frmMain shown as the start shows it.
     ''' </summary>
     Public Function StartMain(ParamArray Args() As String) As frmMain
-        Environment.SetEnvironmentVariable("XDG_DATA_HOME", NewFolder())
+        Return StartIn(NewFolder(), Args)
+    End Function
+
+    ''' <summary>
+    ''' frmMain started again with the user data of an earlier start.
+    ''' </summary>
+    Public Function StartIn(ByVal DataHome As String, ParamArray Args() As String) As frmMain
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", DataHome)
         Dim app As Object = GetType(frmMain).Assembly.GetType("yEdit2.My.MyProject").GetProperty("Application", Flags).GetValue(Nothing)
         app.GetType().GetProperty("InternalCommandLine", Flags).SetValue(app, New ObjectModel.ReadOnlyCollection(Of String)(Args))
         Run(app, "OnCreateMainForm")
@@ -75,5 +82,28 @@ Module Harness
 
     Public Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
         Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
+    End Function
+End Module
+
+Module Opener
+    ''' <summary>
+    ''' Puts an xdg-open first on the PATH that writes what it is asked to open into the file returned.
+    ''' </summary>
+    Public Function FakeOpener() As String
+        Dim strFolder As String = NewFolder()
+        Dim strRecord As String = IO.Path.Combine(strFolder, "opened.txt")
+        Dim strScript As String = IO.Path.Combine(strFolder, "xdg-open")
+        IO.File.WriteAllText(strScript, "#!/bin/sh" & vbLf & "echo ""$1"" >> '" & strRecord & "'" & vbLf)
+        Process.Start("chmod", "+x """ & strScript & """").WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", strFolder & IO.Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
+        Return strRecord
+    End Function
+
+    Public Function WaitForLines(ByVal strFile As String, ByVal Count As Integer) As String()
+        Dim dtEnd As DateTime = Now.AddSeconds(10)
+        Do While Now < dtEnd AndAlso Not (IO.File.Exists(strFile) AndAlso IO.File.ReadAllLines(strFile).Length >= Count)
+            Threading.Thread.Sleep(50)
+        Loop
+        Return IO.File.ReadAllLines(strFile)
     End Function
 End Module
