@@ -703,7 +703,7 @@ TryPwdAgain:
         Else
             ChangePasswordToolStripMenuItem.Enabled = True
         End If
-        If CurrentFilename Is Nothing Then
+        If CurrentFilename = Nothing Then
             ChangePasswordToolStripMenuItem.Enabled = False
         End If
     End Sub
