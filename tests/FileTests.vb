@@ -21,7 +21,7 @@ Public Class FileTests
         Assert.Equal("It was a dark night." & vbLf & "Rain fell.", f.txtMain.Text)
         Assert.Equal("yEdit - story one.txt", f.Text)
         Assert.Equal("Count: 7", f.tsl2.Text)
-        f.Dispose()
+        Finish(f)
     End Sub
 
     <Fact>
@@ -32,7 +32,7 @@ Public Class FileTests
             Dim f As frmMain = StartMain()
             Assert.Equal(LibSpacejock.App.Path, DATAPATH)
             Assert.Equal(750L, Field(f, "mvarWordTarget"))
-            f.Dispose()
+            Finish(f)
         Finally
             IO.File.Delete(strIni)
         End Try
@@ -45,10 +45,10 @@ Public Class FileTests
         f.Bounds = New Rectangle(60, 70, 700, 480)
         cSettingsW.StoreWindowSettings("Main", f)
         cSettings.SaveSettings(SETTINGS_FILE)
-        f.Dispose()
+        Finish(f)
         f = StartIn(strHome)
         Assert.Equal(New Rectangle(60, 70, 700, 480), f.Bounds)
-        f.Dispose()
+        Finish(f)
     End Sub
 
     <Fact>
@@ -70,7 +70,7 @@ Public Class FileTests
         f.SaveToolStripMenuItem.PerformClick()
         Assert.Equal("new text", IO.File.ReadAllText(strTxt))
         Assert.Equal("old text", IO.File.ReadAllText(strTxt & ".bak"))
-        f.Dispose()
+        Finish(f)
     End Sub
 
     <Fact>
@@ -94,7 +94,7 @@ Public Class FileTests
         WithDialogs(Sub(d) Click(d, "Yes"), Sub() bQuit = CBool(Run(f, "TryAndQuit")))
         Assert.True(bQuit)
         Assert.Equal("saved on quit", IO.File.ReadAllText(strTxt))
-        f.Dispose()
+        Finish(f)
     End Sub
 
     <Fact>
@@ -111,7 +111,7 @@ Public Class FileTests
         Assert.Equal("Target: 1450", f.tsl1.Text)
         f.Count500ToolStripMenuItem.PerformClick()
         Assert.Equal({"Target: 503", "Count: 3", "To do: 500"}, {f.tsl1.Text, f.tsl2.Text, f.tsl3.Text})
-        f.Dispose()
+        Finish(f)
     End Sub
 
     <Fact>
@@ -126,7 +126,7 @@ Public Class FileTests
         Assert.Equal(500, cSettings.sGet("Words", 0))
         Assert.Equal(30, Field(f, "SaveEvery"))
         Assert.True(f.Enabled)
-        f.Dispose()
+        Finish(f)
     End Sub
 
     <Fact>
@@ -145,7 +145,7 @@ Public Class FileTests
         Assert.Equal(strFamily, cSettings.sGet("MainWindowFontName", ""))
         f.txtMain.SelectAll()
         Assert.Equal(20.0F, f.txtMain.SelectionFont.Size)
-        f.Dispose()
+        Finish(f)
     End Sub
 
     <Fact>
@@ -158,7 +158,7 @@ Public Class FileTests
         Dim strBackup As String = IO.Directory.GetFiles(IO.Path.Combine(DATAPATH, "Autobackups"), "*.rtf").Single
         Assert.Contains("a text to keep", IO.File.ReadAllText(strBackup))
         Assert.StartsWith("Backed up ", f.tsl4.Text)
-        f.Dispose()
+        Finish(f)
     End Sub
 
     <Fact>
@@ -171,6 +171,6 @@ Public Class FileTests
         Assert.Equal({cLog.CurrentLogFilename}, WaitForLines(strOpened, 1))
         f.OpenAutobackupsFolderToolStripMenuItem.PerformClick()
         Assert.Equal({cLog.CurrentLogFilename, DATAPATH}, WaitForLines(strOpened, 2))
-        f.Dispose()
+        Finish(f)
     End Sub
 End Class

@@ -40,8 +40,12 @@ Module Harness
         Return obj.GetType().GetMethod(Name, Flags).Invoke(obj, Args)
     End Function
 
+    ''' <summary>
+    ''' A private field, or a WithEvents one, which VB keeps as a property.
+    ''' </summary>
     Public Function Field(ByVal obj As Object, ByVal Name As String) As Object
-        Return obj.GetType().GetField(Name, Flags).GetValue(obj)
+        Dim fld As FieldInfo = obj.GetType().GetField(Name, Flags)
+        Return If(fld Is Nothing, obj.GetType().GetProperty(Name, Flags).GetValue(obj), fld.GetValue(obj))
     End Function
 
     Public Sub SetField(ByVal obj As Object, ByVal Name As String, ByVal Value As Object)
@@ -52,10 +56,11 @@ Module Harness
     ''' Runs Action while every modal dialog that opens is handed to Answer.
     ''' </summary>
     Public Sub WithDialogs(ByVal Answer As Action(Of Form), ByVal Action As Action)
+        Dim lstDialogs As New HashSet(Of Form)
         Using tmr As New Timer With {.Interval = 50}
             AddHandler tmr.Tick, Sub()
                                      For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
-                                         If frm.Modal AndAlso frm.Visible Then
+                                         If frm.Modal AndAlso frm.Visible AndAlso lstDialogs.Add(frm) Then
                                              Answer(frm)
                                          End If
                                      Next
@@ -63,6 +68,18 @@ Module Harness
             tmr.Start()
             Action()
         End Using
+        For Each frm As Form In lstDialogs
+            frm.Dispose()
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Disposes frmMain with the windows it keeps, since Mono can't finalize a form that was left.
+    ''' </summary>
+    Public Sub Finish(ByVal f As frmMain)
+        CType(Field(f, "Find"), Form).Dispose()
+        CType(Field(f, "Updater"), Form)?.Dispose()
+        f.Dispose()
     End Sub
 
     ''' <summary>

@@ -48,7 +48,7 @@ Public Class PasswordTests
         f.txtMain.ClearUndo()
         Run(f, "CheckUndoMenus")
         Assert.False(f.UndoToolStripMenuItem.Enabled)
-        f.Dispose()
+        Finish(f)
     End Sub
 
     <Fact>
@@ -73,7 +73,7 @@ Public Class PasswordTests
         WithPasswords(Sub() Run(f, "LoadNewFile", strYedit, False), "wrong")
         Assert.Equal("", f.txtMain.Text)
         Assert.Equal("", Field(f, "CurrentFilename"))
-        f.Dispose()
+        Finish(f)
     End Sub
 
     <Fact>
@@ -83,7 +83,7 @@ Public Class PasswordTests
         IO.File.WriteAllText(strFile, "*PWD*" & f.CryptString("{\rtf1\ansi Old words\par}", "pw"), Text.Encoding.GetEncoding(28591))
         WithPasswords(Sub() Run(f, "LoadNewFile", strFile, False), "pw")
         Assert.Equal("Old words", f.txtMain.Text.Trim)
-        f.Dispose()
+        Finish(f)
     End Sub
 
     <Fact>
@@ -93,10 +93,10 @@ Public Class PasswordTests
         Run(f, "FileToolStripMenuItem_DropDownOpening", Nothing, Nothing)
         Assert.False(f.ChangePasswordToolStripMenuItem.Enabled)
         Dim strRtf As String = ""
-        f.Dispose()
+        Finish(f)
         f = StartWithRtf(strRtf)
         Run(f, "FileToolStripMenuItem_DropDownOpening", Nothing, Nothing)
         Assert.True(f.ChangePasswordToolStripMenuItem.Enabled)
-        f.Dispose()
+        Finish(f)
     End Sub
 End Class

@@ -4,6 +4,6 @@ Public Class StartTests
         Dim f As frmMain = StartMain()
         Assert.Equal({"File", "Edit", "Words", "Tools", "Help"}, f.MenuStrip1.Items.Cast(Of ToolStripItem).Select(Function(i) i.Text).ToArray)
         Assert.True(f.StatusStrip1.Visible)
-        f.Dispose()
+        Finish(f)
     End Sub
 End Class
