@@ -75,7 +75,7 @@ Namespace SJFind
             Dim mtc As Match = Nothing
             If CurrentFind.Direction = SearchDirection.Forward Then
                 mtc = NextMatch(rx, mvarStartFrom)
-                If mtc IsNot Nothing AndAlso MatchKey(mtc) = mvarLastMatch Then
+                If mtc IsNot Nothing AndAlso MatchKey(mtc, rx) = mvarLastMatch Then
                     mtc = NextMatch(rx, mvarStartFrom + 1)
                 End If
             Else
@@ -90,7 +90,7 @@ Namespace SJFind
                 Return -1
             End If
             mvarMatchValue = mtc.Value
-            mvarLastMatch = MatchKey(mtc)
+            mvarLastMatch = MatchKey(mtc, rx)
             Return mtc.Index
         End Function
 
@@ -105,8 +105,8 @@ Namespace SJFind
         ''' <summary>
         ''' What makes a match the same one: the text, the search and the place.
         ''' </summary>
-        Private Function MatchKey(ByVal mtc As Match) As String
-            Return mtc.Index & ChrW(0) & CurrentFind.GetRegex().ToString() & ChrW(0) & CurrentFind.Sensitive & ChrW(0) & mvarText
+        Private Function MatchKey(ByVal mtc As Match, ByVal rx As Regex) As String
+            Return mtc.Index & ChrW(0) & rx.ToString() & ChrW(0) & rx.Options & ChrW(0) & mvarText
         End Function
     End Class
 

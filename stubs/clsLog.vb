@@ -31,7 +31,8 @@ Namespace LibSpacejock
         End Sub
 
         ''' <summary>
-        ''' Appends what was collected, then the separator, and starts a new collection.
+        ''' Appends what was collected, then the separator, and starts a new collection; a log that
+        ''' can't be written keeps what it collected and stops nothing.
         ''' </summary>
         Public Sub WriteActionsToLog(ByVal Separator As String)
             If mvarActions.Count = 0 Then
