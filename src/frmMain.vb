@@ -347,6 +347,7 @@ Public Class frmMain
     Private Sub ClearData()
         Try
             CurrentPassword = ""
+            SecureMode = False
             LastActionTimer = DateTime.FromOADate(0)
             AutoSaveTimer = 0
             txtMain.Text = ""

@@ -76,13 +76,35 @@ Public Class PasswordTests
         Finish(f)
     End Sub
 
+    ''' <summary>
+    ''' Opens a file protected by "pw" in the old format, without the V2 marker, from Folder.
+    ''' </summary>
+    Private Sub OpenOldFile(ByVal f As frmMain, ByVal Folder As String)
+        Dim strFile As String = IO.Path.Combine(Folder, "old.yedit2")
+        IO.File.WriteAllText(strFile, "*PWD*" & f.CryptString("{\rtf1\ansi Old words\par}", "pw"), Text.Encoding.GetEncoding(28591))
+        WithPasswords(Sub() Run(f, "LoadNewFile", strFile, False), "pw")
+    End Sub
+
     <Fact>
     Public Sub AnOldFileWithoutTheV2MarkerStillOpens()
         Dim f As frmMain = StartMain()
-        Dim strFile As String = IO.Path.Combine(NewFolder(), "old.yedit2")
-        IO.File.WriteAllText(strFile, "*PWD*" & f.CryptString("{\rtf1\ansi Old words\par}", "pw"), Text.Encoding.GetEncoding(28591))
-        WithPasswords(Sub() Run(f, "LoadNewFile", strFile, False), "pw")
+        OpenOldFile(f, NewFolder())
         Assert.Equal("Old words", f.txtMain.Text.Trim)
+        Finish(f)
+    End Sub
+
+    <Fact>
+    Public Sub ANewTextAfterAProtectedFileIsClosedIsSavedAsRtf()
+        Dim f As frmMain = StartMain()
+        Dim strFolder As String = NewFolder()
+        OpenOldFile(f, strFolder)
+        f.CloseToolStripMenuItem.PerformClick()
+        f.txtMain.Text = "Another fresh text"
+        WithDialogs(Sub(d)
+                        AllControls(d).OfType(Of ComboBox).Single(Function(c) c.Text.StartsWith("New File")).Text = IO.Path.Combine(strFolder, "fresh")
+                        Click(d, "Save")
+                    End Sub, Sub() f.SaveAsToolStripMenuItem.PerformClick())
+        Assert.Contains("Another fresh text", IO.File.ReadAllText(IO.Path.Combine(strFolder, "fresh.rtf")))
         Finish(f)
     End Sub
 
