@@ -34,7 +34,13 @@ Namespace LibSpacejock
             Return BaseUrl & "/" & Filename
         End Function
 
+        ''' <summary>
+        ''' Opens the address in the browser; one without a scheme, such as www.example.com, as a web address.
+        ''' </summary>
         Public Sub WebSiteVisit(ByVal Address As String)
+            If Not Address.Contains("://") AndAlso Not Address.StartsWith("mailto:", StringComparison.OrdinalIgnoreCase) Then
+                Address = "http://" & Address
+            End If
             Call New clsFile().RunFile(Address)
         End Sub
     End Class

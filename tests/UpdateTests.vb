@@ -89,6 +89,8 @@ Public Class UpdateTests
         Dim f As frmMain = StartMain()
         Run(f, "RichTextBox1_LinkClicked", f.txtMain, New LinkClickedEventArgs("http://127.0.0.1/notes"))
         Assert.Equal({"http://127.0.0.1/notes"}, WaitForLines(strOpened, 1))
+        Run(f, "RichTextBox1_LinkClicked", f.txtMain, New LinkClickedEventArgs("www.example.com/two"))
+        Assert.Equal({"http://127.0.0.1/notes", "http://www.example.com/two"}, WaitForLines(strOpened, 2))
         Finish(f)
     End Sub
 End Class
