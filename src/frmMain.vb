@@ -330,11 +330,10 @@ Public Class frmMain
 
 
             If case_output <> "" Then
-                FileSaveAs = True
                 If Trim(cFile.ExtOnly(case_output)) = "" Then
                     case_output = case_output & "." & Extension
                 End If
-                SaveFile(case_output, txtMain.Rtf)
+                FileSaveAs = SaveFile(case_output, txtMain.Rtf)
                 UpdateWordCount(False)
             End If
 
@@ -442,7 +441,7 @@ TryPwdAgain:
         StartWCTimer()
     End Sub
 
-    Private Sub SaveFile(ByVal SaveFilename As String, ByVal RTFText As String)
+    Private Function SaveFile(ByVal SaveFilename As String, ByVal RTFText As String) As Boolean
         StopWCTimer()
         Try
             If cFile.ExtOnly(SaveFilename) = "" Then
@@ -452,7 +451,7 @@ TryPwdAgain:
                 cFile.MoveFile(SaveFilename, SaveFilename & ".bak")
             Catch ex As Exception
             End Try
-            If cFile.ExtOnly(SaveFilename).ToLower = "yedit2" Then
+            If cFile.ExtOnly(SaveFilename).ToLower = "yedit2" And CurrentPassword <> "" Then
                 SaveEncrypted(RTFText, SaveFilename, CurrentPassword)
             Else
                 cFile.WriteTextFile(SaveFilename, RTFText, False)
@@ -464,11 +463,13 @@ TryPwdAgain:
             cSettingsW.StoreWindowSettings("Main", Me)
 
             UpdateWindowTitle()
+            SaveFile = True
         Catch ex As Exception
             cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod)
+            MsgBox("Unable to save " & SaveFilename & ": " & ex.Message, MsgBoxStyle.Exclamation)
         End Try
         StartWCTimer()
-    End Sub
+    End Function
 
     Private Sub UpdateWordCount(ByVal Force As Boolean)
         If strWCContent.Length = txtMain.TextLength And Not Force Then
@@ -902,11 +903,9 @@ TryPwdAgain:
         SaveCurrentOrRequestFilename = False
         If CurrentFilename <> "" Then
             If LCase(cFile.ExtOnly(CurrentFilename)) = "rtf" Then
-                SaveFile(CurrentFilename, txtMain.Rtf)
-                SaveCurrentOrRequestFilename = True
+                SaveCurrentOrRequestFilename = SaveFile(CurrentFilename, txtMain.Rtf)
             Else
-                SaveFile(CurrentFilename, txtMain.Text)
-                SaveCurrentOrRequestFilename = True
+                SaveCurrentOrRequestFilename = SaveFile(CurrentFilename, txtMain.Text)
             End If
         Else
             If FileSaveAs(CurrentFilename) Then

@@ -94,6 +94,17 @@ Public Class FileTests
         WithDialogs(Sub(d) Click(d, "Yes"), Sub() bQuit = CBool(Run(f, "TryAndQuit")))
         Assert.True(bQuit)
         Assert.Equal("saved on quit", IO.File.ReadAllText(strTxt))
+
+        IO.Directory.Delete(IO.Path.GetDirectoryName(strTxt), True)
+        f.txtMain.Text = "kept when the save fails"
+        lstAsked.Clear()
+        WithDialogs(Sub(d)
+                        lstAsked.Add(MessageOf(d))
+                        Click(d, If(lstAsked.Count = 1, "Yes", "OK"))
+                    End Sub, Sub() bQuit = CBool(Run(f, "TryAndQuit")))
+        Assert.False(bQuit)
+        Assert.StartsWith("Unable to save " & strTxt, lstAsked.Last)
+        Assert.Equal("kept when the save fails", f.txtMain.Text)
         Finish(f)
     End Sub
 

@@ -94,17 +94,20 @@ Public Class PasswordTests
     End Sub
 
     <Fact>
-    Public Sub ANewTextAfterAProtectedFileIsClosedIsSavedAsRtf()
+    Public Sub WithoutAPasswordSaveAsWritesTheTextAsRtf()
         Dim f As frmMain = StartMain()
         Dim strFolder As String = NewFolder()
         OpenOldFile(f, strFolder)
-        f.CloseToolStripMenuItem.PerformClick()
-        f.txtMain.Text = "Another fresh text"
-        WithDialogs(Sub(d)
-                        AllControls(d).OfType(Of ComboBox).Single(Function(c) c.Text.StartsWith("New File")).Text = IO.Path.Combine(strFolder, "fresh")
-                        Click(d, "Save")
-                    End Sub, Sub() f.SaveAsToolStripMenuItem.PerformClick())
-        Assert.Contains("Another fresh text", IO.File.ReadAllText(IO.Path.Combine(strFolder, "fresh.rtf")))
+        For Each strName As String In {"fresh", "kept.yedit2"}
+            f.CloseToolStripMenuItem.PerformClick()
+            f.txtMain.Text = "Text for " & strName
+            WithDialogs(Sub(d)
+                            AllControls(d).OfType(Of ComboBox).Single(Function(c) c.Text.StartsWith("New File")).Text = IO.Path.Combine(strFolder, strName)
+                            Click(d, "Save")
+                        End Sub, Sub() f.SaveAsToolStripMenuItem.PerformClick())
+        Next
+        Assert.Contains("Text for fresh", IO.File.ReadAllText(IO.Path.Combine(strFolder, "fresh.rtf")))
+        Assert.Contains("Text for kept.yedit2", IO.File.ReadAllText(IO.Path.Combine(strFolder, "kept.yedit2")))
         Finish(f)
     End Sub
 
