@@ -255,7 +255,6 @@ Public Class frmMain
             StopWCTimer()
 
             Try
-                AutoSaveTimer += TimerAutobackup.Interval / 1000
                 UpdateWordCount(False)
                 CheckUndoMenus()
                 If AutoSaveTimer >= SaveEvery Then
@@ -578,7 +577,7 @@ TryPwdAgain:
             Dim AutoFolder As String = IO.Path.Combine(DATAPATH, "Autobackups")
             cFile.MkMissingDir(AutoFolder)
 
-            Dim BackupFName As String = IO.Path.Combine(AutoFolder, "AutoBackup-" & Format(Now, "yyyy-MM-dd hh-mm-ss"))
+            Dim BackupFName As String = IO.Path.Combine(AutoFolder, "AutoBackup-" & Format(Now, "yyyy-MM-dd HH-mm-ss"))
             If SecureMode Then
                 BackupFName = BackupFName & ".yedit2"
             Else
@@ -674,7 +673,8 @@ TryPwdAgain:
     End Sub
 
     Private Sub OpenAutobackupsFolderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenAutobackupsFolderToolStripMenuItem.Click
-        cFile.RunFile(DATAPATH)
+        cFile.MkMissingDir(IO.Path.Combine(DATAPATH, "Autobackups"))
+        cFile.RunFile(IO.Path.Combine(DATAPATH, "Autobackups"))
     End Sub
 
     Private Sub Count250ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Count250ToolStripMenuItem.Click
@@ -736,6 +736,7 @@ TryPwdAgain:
             End If
             frmPwd.ShowDialog()
             If frmPwd.Cancelled Then
+                frmPwd.Dispose()
                 If CurrentPassword.Length = 0 Then
                     SecureMode = False
                 End If
@@ -743,6 +744,7 @@ TryPwdAgain:
                 Exit Function
             Else
                 CurrentPassword = frmPwd.Password
+                frmPwd.Dispose()
                 SecureMode = True
                 GetPassword = True
             End If
@@ -793,7 +795,7 @@ TryPwdAgain:
     Private Sub Find_DoFind(FindOptions As SJFind.FindOptions) Handles Find.FindEvent
         Try
             If FindOptions.EnteredSearchString <> CurrentFind.EnteredSearchString Or Not FindOptions.Sensitive = CurrentFind.Sensitive Or Not FindOptions.UseRegex = CurrentFind.UseRegex Then
-                RichTextBox1.Select(0, 0)
+                If FindOptions.Direction = SJFind.SearchDirection.Forward Then txtMain.Select(0, 0)
                 ResetFind()
             End If
             CurrentFind.CopyFrom(FindOptions)
@@ -902,7 +904,7 @@ TryPwdAgain:
     Private Function SaveCurrentOrRequestFilename() As Boolean
         SaveCurrentOrRequestFilename = False
         If CurrentFilename <> "" Then
-            If LCase(cFile.ExtOnly(CurrentFilename)) = "rtf" Then
+            If LCase(cFile.ExtOnly(CurrentFilename)) = "rtf" Or LCase(cFile.ExtOnly(CurrentFilename)) = "yedit2" Then
                 SaveCurrentOrRequestFilename = SaveFile(CurrentFilename, txtMain.Rtf)
             Else
                 SaveCurrentOrRequestFilename = SaveFile(CurrentFilename, txtMain.Text)

@@ -173,7 +173,7 @@ Public Class FileTests
     End Sub
 
     <Fact>
-    Public Sub ViewLogWritesTheLogAndOpensItAndTheDataFolderOpens()
+    Public Sub ViewLogWritesTheLogAndOpensItAndTheAutobackupsFolderOpens()
         Dim strOpened As String = FakeOpener()
         Dim f As frmMain = StartMain()
         cLog.AddAction("a marked action")
@@ -181,7 +181,7 @@ Public Class FileTests
         Assert.Contains("a marked action", IO.File.ReadAllText(cLog.CurrentLogFilename))
         Assert.Equal({cLog.CurrentLogFilename}, WaitForLines(strOpened, 1))
         f.OpenAutobackupsFolderToolStripMenuItem.PerformClick()
-        Assert.Equal({cLog.CurrentLogFilename, DATAPATH}, WaitForLines(strOpened, 2))
+        Assert.Equal({cLog.CurrentLogFilename, IO.Path.Combine(DATAPATH, "Autobackups")}, WaitForLines(strOpened, 2))
         Finish(f)
     End Sub
 End Class
