@@ -673,8 +673,9 @@ TryPwdAgain:
     End Sub
 
     Private Sub OpenAutobackupsFolderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenAutobackupsFolderToolStripMenuItem.Click
-        cFile.MkMissingDir(IO.Path.Combine(DATAPATH, "Autobackups"))
-        cFile.RunFile(IO.Path.Combine(DATAPATH, "Autobackups"))
+        Dim AutoFolder As String = IO.Path.Combine(DATAPATH, "Autobackups")
+        cFile.MkMissingDir(AutoFolder)
+        cFile.RunFile(AutoFolder)
     End Sub
 
     Private Sub Count250ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Count250ToolStripMenuItem.Click
