@@ -81,8 +81,8 @@ Public Class frmMain
         Find.ResetControls(False, False)
 
         Try
-            mvarWordTarget = cSettings.sGet("Words", 500)
-            SaveEvery = cSettings.sGet("Seconds", 300)
+            mvarWordTarget = cSettings.sGet("Words", DefaultWords)
+            SaveEvery = cSettings.sGet("Seconds", DefaultSeconds)
             MostRecentPath = cSettings.sGet("RecentPath", DATAPATH)
             mvarTotalWordCount = 0
             If My.Application.CommandLineArgs.Count > 0 Then
@@ -658,8 +658,8 @@ TryPwdAgain:
     Private Sub SettingsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SettingsToolStripMenuItem.Click
         Dim f As New frmSettings
         f.ShowDialog()
-        SaveEvery = cSettings.sGet("Seconds", 300)
-        mvarWordTarget = cSettings.sGet("Words", 500)
+        SaveEvery = cSettings.sGet("Seconds", DefaultSeconds)
+        mvarWordTarget = cSettings.sGet("Words", DefaultWords)
         UpdateWordCount(True)
     End Sub
 
