@@ -322,17 +322,17 @@ Public Class frmMain
                 DefaultFilename = IO.Path.Combine(cSpecialFolders.MyDocsFolder, DefaultFile)
             End If
 
-            Dim case_output As String
+            Dim OutputFilename As String
             Dim cfs As New clsFileSel
-            case_output = cfs.GetOutputFilename("Please specify your output file", cFile.PathOnly(DefaultFilename), cFile.FileOnly(DefaultFilename), DefaultFilter)
+            OutputFilename = cfs.GetOutputFilename("Please specify your output file", cFile.PathOnly(DefaultFilename), cFile.FileOnly(DefaultFilename), DefaultFilter)
 
 
 
-            If case_output <> "" Then
-                If Trim(cFile.ExtOnly(case_output)) = "" Then
-                    case_output = case_output & "." & Extension
+            If OutputFilename <> "" Then
+                If Trim(cFile.ExtOnly(OutputFilename)) = "" Then
+                    OutputFilename = OutputFilename & "." & Extension
                 End If
-                FileSaveAs = SaveFile(case_output, txtMain.Rtf)
+                FileSaveAs = SaveFile(OutputFilename, txtMain.Rtf)
                 UpdateWordCount(False)
             End If
 
@@ -365,17 +365,17 @@ Public Class frmMain
 
     Private Sub LoadNewFile(ByVal NewFilename As String, ByVal ExitOnBadPassword As Boolean)
         StopWCTimer()
-        Dim str As String = ""
+        Dim strContent As String = ""
         Try
-            If cFile.LoadTextFile(NewFilename, str, False) Then
+            If cFile.LoadTextFile(NewFilename, strContent, False) Then
                 ClearData()
                 Dim bNewVersion As Boolean
                 If cFile.ExtOnly(NewFilename).ToLower = "yedit2" Then
-                    If str.Substring(0, yEdit2PwdString.Length) = yEdit2PwdString Then
-                        str = str.Substring(yEdit2PwdString.Length)
-                        If str.Substring(0, yEdit2v2String.Length) = yEdit2v2String Then
+                    If strContent.Substring(0, yEdit2PwdString.Length) = yEdit2PwdString Then
+                        strContent = strContent.Substring(yEdit2PwdString.Length)
+                        If strContent.Substring(0, yEdit2v2String.Length) = yEdit2v2String Then
                             bNewVersion = True
-                            str = str.Substring(yEdit2v2String.Length)
+                            strContent = strContent.Substring(yEdit2v2String.Length)
                         End If
                         SecureMode = True
                         Dim bPwdFailed As Boolean
@@ -391,7 +391,7 @@ Public Class frmMain
                             End If
                             If bNewVersion Then
                                 Dim hash As String = cText.CalculateMD5Hash(CurrentPassword)
-                                If Not str.Contains(hash) Then
+                                If Not strContent.Contains(hash) Then
                                     If MsgBox("Incorrect password", MsgBoxStyle.RetryCancel) = MsgBoxResult.Retry Then
                                         Threading.Thread.Sleep(2000)
                                         bPwdFailed = True
@@ -409,27 +409,27 @@ Public Class frmMain
                                         End If
                                     End If
                                 Else
-                                    str = str.Substring(hash.Length)
+                                    strContent = strContent.Substring(hash.Length)
                                     bPwdFailed = False
                                 End If
                             End If
 TryPwdAgain:
                         Loop While bPwdFailed
-                        str = CryptString(str, CurrentPassword)
+                        strContent = CryptString(strContent, CurrentPassword)
                     End If
 
                 End If
                 Try
-                    txtMain.Rtf = str
+                    txtMain.Rtf = strContent
                 Catch ex As Exception
-                    txtMain.Text = str
+                    txtMain.Text = strContent
                 End Try
                 ReformatText()
                 cDelay.DoEvents()
                 CurrentFilename = NewFilename
                 MostRecentPath = cFile.PathOnly(CurrentFilename)
                 strMainContent = txtMain.Text
-                str = ""
+                strContent = ""
                 UpdateWordCount(False)
 
             End If
