@@ -43,14 +43,14 @@ Friend Class frmPickFont
     End Sub
 
     Private Sub frmPickFont_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-        Dim sngTemp As Integer
+        Dim intSize As Integer
 
         ' Separate Try blocks keep one failure from blocking the rest.
         Try
             cmbFontSize.Items.Clear()
             ' Adds 8, 10 ... 48; the drop-down list can't select a stored size outside these.
-            For sngTemp = 8 To 48 Step 2
-                cmbFontSize.Items.Add(sngTemp)
+            For intSize = 8 To 48 Step 2
+                cmbFontSize.Items.Add(intSize)
             Next
         Catch ex As Exception
             cLog.AddAction(ex, System.Reflection.MethodBase.GetCurrentMethod())
