@@ -1,7 +1,5 @@
 ' Stand-in for the maker's library SJFind, which can't be had: the search options and the search
 ' in a text, plain or by regular expression. Called members only.
-Imports System.Text.RegularExpressions
-
 Namespace SJFind
 
     Public Enum SearchDirection
