@@ -574,10 +574,7 @@ TryPwdAgain:
                 Exit Sub
             End If
 
-            Dim AutoFolder As String = IO.Path.Combine(DATAPATH, "Autobackups")
-            cFile.MkMissingDir(AutoFolder)
-
-            Dim BackupFName As String = IO.Path.Combine(AutoFolder, "AutoBackup-" & Format(Now, "yyyy-MM-dd HH-mm-ss"))
+            Dim BackupFName As String = IO.Path.Combine(AutobackupsFolder(), "AutoBackup-" & Format(Now, "yyyy-MM-dd HH-mm-ss"))
             If SecureMode Then
                 BackupFName = BackupFName & ".yedit2"
             Else
@@ -673,10 +670,16 @@ TryPwdAgain:
     End Sub
 
     Private Sub OpenAutobackupsFolderToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenAutobackupsFolderToolStripMenuItem.Click
-        Dim AutoFolder As String = IO.Path.Combine(DATAPATH, "Autobackups")
-        cFile.MkMissingDir(AutoFolder)
-        cFile.RunFile(AutoFolder)
+        cFile.RunFile(AutobackupsFolder())
     End Sub
+
+    ''' <summary>
+    ''' The folder of the automatic backups, made if it is missing.
+    ''' </summary>
+    Private Function AutobackupsFolder() As String
+        AutobackupsFolder = IO.Path.Combine(DATAPATH, "Autobackups")
+        cFile.MkMissingDir(AutobackupsFolder)
+    End Function
 
     Private Sub Count250ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Count250ToolStripMenuItem.Click
         UpdateWordCount(True)
